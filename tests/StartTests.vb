@@ -1,0 +1,24 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub SplashHandsOverToMainWindowOnKeyPress()
+        NewFolder()
+        Try
+            Dim frmStart As frmSplash = Run(Function()
+                                                Dim frm As New frmSplash
+                                                frm.Show()
+                                                Return frm
+                                            End Function)
+            ActivateWindow()
+            Xdotool("key a")
+            Until(Function() Run(Function() Application.OpenForms.OfType(Of frmMain).Any(Function(f) f.Visible)))
+            Assert.False(Run(Function() frmStart.Visible))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+End Class
