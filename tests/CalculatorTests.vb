@@ -65,6 +65,12 @@ Public Class CalculatorTests
             Calculate(frm, 0, 0, "20", "32")
             Run(Sub()
                     Assert.True(frm.btnAddHistory.Visible)
+                    frm.txtDBH.Text = "24"
+                    Assert.Equal("", frm.txtVolume.Text)
+                    Assert.False(frm.btnAddHistory.Visible)
+                End Sub)
+            Calculate(frm, 0, 0, "20", "32")
+            Run(Sub()
                     frm.txtHeight.Text = "48"
                     Assert.Equal("", frm.txtVolume.Text)
                     Assert.False(frm.btnAddHistory.Visible)

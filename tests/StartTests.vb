@@ -14,7 +14,8 @@ Public Class StartTests
                                             End Function)
             ActivateWindow()
             Xdotool("key a")
-            Until(Function() Run(Function() Application.OpenForms.OfType(Of frmMain).Any(Function(f) f.Visible)))
+            ' Well before the splash's own 10 s timer would hand over.
+            Until(Function() Run(Function() Application.OpenForms.OfType(Of frmMain).Any(Function(f) f.Visible)), 5)
             Assert.False(Run(Function() frmStart.Visible))
         Finally
             CloseAll()

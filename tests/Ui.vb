@@ -9,13 +9,22 @@ Imports Xunit
 ''' </summary>
 Module Ui
 
+    Private ReadOnly lSaid As New List(Of String)
+    Private sAnswer As String = ""
     Private ReadOnly ctlLoop As Control = StartLoop()
 
+    ''' <summary>
+    ''' Starts the loop, with a user who reads each message or input box that opens, types
+    ''' sAnswer where it asks for text, and presses OK.
+    ''' </summary>
     Private Function StartLoop() As Control
         Dim ctl As Control = Nothing, evReady As New Threading.ManualResetEvent(False)
         Dim tLoop As New Threading.Thread(Sub()
                                               ctl = New Control
                                               ctl.CreateControl()
+                                              Dim tmrUser As New Timer With {.Interval = 100}
+                                              AddHandler tmrUser.Tick, AddressOf AnswerBox
+                                              tmrUser.Start()
                                               evReady.Set()
                                               Application.Run()
                                           End Sub)
@@ -26,6 +35,19 @@ Module Ui
         Return ctl
     End Function
 
+    Private Sub AnswerBox(ByVal sender As Object, ByVal e As EventArgs)
+        Dim frmBox As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        If frmBox Is Nothing Then Return
+        Dim fiText = frmBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim sSaid As String = If(fiText Is Nothing, "", CStr(fiText.GetValue(frmBox)))
+        For Each ctl As Control In frmBox.Controls
+            If TypeOf ctl Is Label Then sSaid &= ctl.Text
+            If TypeOf ctl Is TextBox Then ctl.Text = sAnswer
+        Next
+        lSaid.Add(sSaid)
+        frmBox.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
     Function Run(Of T)(ByVal fWork As Func(Of T)) As T
         Return CType(ctlLoop.Invoke(fWork), T)
     End Function
@@ -33,6 +55,16 @@ Module Ui
     Sub Run(ByVal aWork As Action)
         ctlLoop.Invoke(aWork)
     End Sub
+
+    ''' <summary>Does aWork on the forms' loop, and gives back what the boxes it opened said.</summary>
+    Function Answering(ByVal aWork As Action, Optional ByVal sTyped As String = "") As List(Of String)
+        Return Run(Function()
+                       lSaid.Clear()
+                       sAnswer = sTyped
+                       aWork()
+                       Return lSaid.ToList()
+                   End Function)
+    End Function
 
     ''' <summary>Makes a new empty folder the working folder, as a first start of the program.</summary>
     Function NewFolder(Optional ByVal bAccepted As Boolean = True) As String
@@ -45,11 +77,11 @@ Module Ui
 
     ''' <summary>Opens the main window as the splash's FormTransfer does, and waits until it is active.</summary>
     Function OpenMain() As frmMain
-        Dim frm As frmMain = Run(Function()
-                                     Dim frmNew As New frmMain
-                                     frmNew.Show()
-                                     Return frmNew
-                                 End Function)
+        Dim frm As frmMain = Nothing
+        Assert.Empty(Answering(Sub()
+                                   frm = New frmMain
+                                   frm.Show()
+                               End Sub))
         WaitActive(frm)
         Return frm
     End Function
@@ -66,42 +98,12 @@ Module Ui
             End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Does aWork on the forms' loop; each message or input box it opens is read, given sTyped
-    ''' where it asks for text, and closed with OK. Gives back what the boxes said.
-    ''' </summary>
-    Function Answering(ByVal aWork As Action, Optional ByVal sTyped As String = "") As List(Of String)
-        Return Run(Function()
-                       Dim lSaid As New List(Of String)
-                       Dim tmrUser As New Timer With {.Interval = 100}
-                       AddHandler tmrUser.Tick, Sub()
-                                                    Dim frmBox As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                                    If frmBox Is Nothing Then Return
-                                                    Dim fiText = frmBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                                    Dim sSaid As String = If(fiText Is Nothing, "", CStr(fiText.GetValue(frmBox)))
-                                                    For Each ctl As Control In frmBox.Controls
-                                                        If TypeOf ctl Is Label Then sSaid &= ctl.Text
-                                                        If TypeOf ctl Is TextBox Then ctl.Text = sTyped
-                                                    Next
-                                                    lSaid.Add(sSaid)
-                                                    frmBox.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
-                                                End Sub
-                       tmrUser.Start()
-                       Try
-                           aWork()
-                       Finally
-                           tmrUser.Dispose()
-                       End Try
-                       Return lSaid
-                   End Function)
-    End Function
-
-    Sub Until(ByVal fDone As Func(Of Boolean))
-        For iTry As Integer = 1 To 150
+    Sub Until(ByVal fDone As Func(Of Boolean), Optional ByVal iSeconds As Integer = 15)
+        For iTry As Integer = 1 To iSeconds * 10
             If fDone() Then Return
             Threading.Thread.Sleep(100)
         Next
-        Throw New TimeoutException("Waited 15 s in vain")
+        Throw New TimeoutException("Waited " & iSeconds & " s in vain")
     End Sub
 
     Function Xdotool(ByVal sArguments As String) As String
