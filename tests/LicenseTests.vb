@@ -2,80 +2,65 @@ Imports System.Windows.Forms
 Imports Xunit
 
 Public Class LicenseTests
+    Inherits FormsTest
 
     <Fact>
     Public Sub FirstStartShowsEulaAndAcceptLeadsToTrialLicense()
         NewFolder(bAccepted:=False)
-        Try
-            Dim frm As frmMain = OpenMain()
-            Run(Sub()
-                    Assert.Same(frm.pgEULA, frm.tabMain.SelectedTab)
-                    frm.tabMain.SelectedTab = frm.pgCalculator
-                    Assert.Same(frm.pgEULA, frm.tabMain.SelectedTab)
+        Dim frm As frmMain = OpenMain()
+        Run(Sub()
+                Assert.Same(frm.pgEULA, frm.tabMain.SelectedTab)
+                frm.tabMain.SelectedTab = frm.pgCalculator
+                Assert.Same(frm.pgEULA, frm.tabMain.SelectedTab)
 
-                    frm.btnAcceptEULA.PerformClick()
+                frm.btnAcceptEULA.PerformClick()
 
-                    Assert.True(IO.File.Exists("License.ini"))
-                    Assert.EndsWith(Format(Today, "MM/dd/yyyy"), frm.lblEULAAccepted.Text)
-                    Assert.Same(frm.pgLicense, frm.tabMain.SelectedTab)
-                    Assert.Equal(Today.ToShortDateString(), frm.txtInstalledOn.Text)
-                    Assert.Equal(IO.File.ReadAllLines("/etc/machine-id")(0).Replace("-", ""), frm.txtLocalInformation.Text)
-                    Assert.StartsWith("You have 10 days left on the 10-day trial period.", frm.lblLicenseInformation.Text)
-                End Sub)
-        Finally
-            CloseAll()
-        End Try
+                Assert.True(IO.File.Exists("License.ini"))
+                Assert.EndsWith(Format(Today, "MM/dd/yyyy"), frm.lblEULAAccepted.Text)
+                Assert.Same(frm.pgLicense, frm.tabMain.SelectedTab)
+                Assert.Equal(Today.ToShortDateString(), frm.txtInstalledOn.Text)
+                Assert.Equal(IO.File.ReadAllLines("/etc/machine-id")(0).Replace("-", ""), frm.txtLocalInformation.Text)
+                Assert.StartsWith("You have 10 days left on the 10-day trial period.", frm.lblLicenseInformation.Text)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub LaterStartShowsEulaAcceptedAndLicenseTab()
         NewFolder()
-        Try
-            Dim frm As frmMain = OpenMain()
-            Run(Sub()
-                    Assert.Same(frm.pgLicense, frm.tabMain.SelectedTab)
-                    frm.tabMain.SelectedTab = frm.pgEULA
-                    Assert.Same(frm.pgEULA, frm.tabMain.SelectedTab)
-                    Assert.False(frm.btnAcceptEULA.Visible)
-                    Assert.False(frm.btnDeclineEULA.Visible)
-                    Assert.True(frm.lblEULAAccepted.Visible)
-                End Sub)
-        Finally
-            CloseAll()
-        End Try
+        Dim frm As frmMain = OpenMain()
+        Run(Sub()
+                Assert.Same(frm.pgLicense, frm.tabMain.SelectedTab)
+                frm.tabMain.SelectedTab = frm.pgEULA
+                Assert.Same(frm.pgEULA, frm.tabMain.SelectedTab)
+                Assert.False(frm.btnAcceptEULA.Visible)
+                Assert.False(frm.btnDeclineEULA.Visible)
+                Assert.True(frm.lblEULAAccepted.Visible)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub WrongKeyLeavesProgramUnlicensed()
         NewFolder()
-        Try
-            Dim frm As frmMain = OpenMain()
-            Run(Sub()
-                    frm.txtLicenseKey.Text = "NOT-A-KEY"
-                    frm.btnCheckKey.PerformClick()
-                    Assert.Equal("", IO.File.ReadAllText("License.ini"))
-                    Assert.True(frm.btnCheckKey.Visible)
-                    Assert.False(frm.txtLicenseKey.ReadOnly)
-                End Sub)
-        Finally
-            CloseAll()
-        End Try
+        Dim frm As frmMain = OpenMain()
+        Run(Sub()
+                frm.txtLicenseKey.Text = "NOT-A-KEY"
+                frm.btnCheckKey.PerformClick()
+                Assert.Equal("", IO.File.ReadAllText("License.ini"))
+                Assert.True(frm.btnCheckKey.Visible)
+                Assert.False(frm.txtLicenseKey.ReadOnly)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub ExpiredTrialKeepsUserOnLicenseTab()
         Dim sFolder As String = NewFolder()
         IO.Directory.SetLastWriteTime(sFolder, Now.AddDays(-20))
-        Try
-            Dim frm As frmMain = OpenMain()
-            Run(Sub()
-                    frm.tabMain.SelectedTab = frm.pgCalculator
-                    Assert.Same(frm.pgLicense, frm.tabMain.SelectedTab)
-                    Assert.Contains("10-day trial period has completed", frm.lblLicenseInformation.Text)
-                End Sub)
-        Finally
-            CloseAll()
-        End Try
+        Dim frm As frmMain = OpenMain()
+        Run(Sub()
+                frm.tabMain.SelectedTab = frm.pgCalculator
+                Assert.Same(frm.pgLicense, frm.tabMain.SelectedTab)
+                Assert.Contains("10-day trial period has completed", frm.lblLicenseInformation.Text)
+            End Sub)
     End Sub
 
     <Fact>
@@ -91,7 +76,6 @@ Public Class LicenseTests
             Assert.Equal("http://www.obvodor.example/", IO.File.ReadAllText("opened").Trim())
         Finally
             Environment.SetEnvironmentVariable("PATH", sPath)
-            CloseAll()
         End Try
     End Sub
 

@@ -143,3 +143,13 @@ Module Ui
     End Function
 
 End Module
+
+''' <summary>Closes every form that a test opened, whether it passed or not.</summary>
+Public MustInherit Class FormsTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+
+End Class
