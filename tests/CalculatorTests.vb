@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports Xunit
 
 Public Class CalculatorTests
@@ -54,19 +55,15 @@ Public Class CalculatorTests
         Assert.Equal({"Diameter must be numeric"}, Calculate(frm, 0, 0, "2x", "32"))
         Assert.Equal("", Run(Function() frm.txtVolume.Text))
 
-        Calculate(frm, 0, 0, "20", "32")
-        Run(Sub()
-                Assert.True(frm.btnAddHistory.Visible)
-                frm.txtDBH.Text = "24"
-                Assert.Equal("", frm.txtVolume.Text)
-                Assert.False(frm.btnAddHistory.Visible)
-            End Sub)
-        Calculate(frm, 0, 0, "20", "32")
-        Run(Sub()
-                frm.txtHeight.Text = "48"
-                Assert.Equal("", frm.txtVolume.Text)
-                Assert.False(frm.btnAddHistory.Visible)
-            End Sub)
+        For Each txtInput As TextBox In {frm.txtDBH, frm.txtHeight}
+            Calculate(frm, 0, 0, "20", "32")
+            Run(Sub()
+                    Assert.True(frm.btnAddHistory.Visible)
+                    txtInput.Text = "24"
+                    Assert.Equal("", frm.txtVolume.Text)
+                    Assert.False(frm.btnAddHistory.Visible)
+                End Sub)
+        Next
     End Sub
 
     <Fact>
