@@ -24,7 +24,7 @@ Partial Class frmMain
     Friend WithEvents pgLicense As System.Windows.Forms.TabPage
     Friend WithEvents pgExit As System.Windows.Forms.TabPage
     Friend WithEvents pctObvoDor As System.Windows.Forms.PictureBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblLicenseKey As System.Windows.Forms.Label
     Friend WithEvents lblLicenseInformation As System.Windows.Forms.Label
     Friend WithEvents lblLocalInformation As System.Windows.Forms.Label
     Friend WithEvents lblInstalledOn As System.Windows.Forms.Label
@@ -37,7 +37,7 @@ Partial Class frmMain
     Friend WithEvents lblEULAAccepted As System.Windows.Forms.Label
     Friend WithEvents btnAcceptEULA As System.Windows.Forms.Button
     Friend WithEvents txtEULA As System.Windows.Forms.TextBox
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblTotalBoardFeet As System.Windows.Forms.Label
     Friend WithEvents txtTotalBoardFeet As System.Windows.Forms.TextBox
     Friend WithEvents lstHistory As System.Windows.Forms.ListBox
     Friend WithEvents cmbCalculationType As System.Windows.Forms.ComboBox
@@ -77,7 +77,7 @@ Partial Class frmMain
         Me.btnClearHistory = New System.Windows.Forms.Button
         Me.lstHistory = New System.Windows.Forms.ListBox
         Me.txtTotalBoardFeet = New System.Windows.Forms.TextBox
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblTotalBoardFeet = New System.Windows.Forms.Label
         Me.pgEULA = New System.Windows.Forms.TabPage
         Me.btnDeclineEULA = New System.Windows.Forms.Button
         Me.lblEULAAccepted = New System.Windows.Forms.Label
@@ -89,7 +89,7 @@ Partial Class frmMain
         Me.txtLicenseKey = New System.Windows.Forms.TextBox
         Me.txtLocalInformation = New System.Windows.Forms.TextBox
         Me.txtInstalledOn = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblLicenseKey = New System.Windows.Forms.Label
         Me.lblLicenseInformation = New System.Windows.Forms.Label
         Me.lblLocalInformation = New System.Windows.Forms.Label
         Me.lblInstalledOn = New System.Windows.Forms.Label
@@ -261,7 +261,7 @@ Partial Class frmMain
         Me.pgHistory.Controls.Add(Me.btnClearHistory)
         Me.pgHistory.Controls.Add(Me.lstHistory)
         Me.pgHistory.Controls.Add(Me.txtTotalBoardFeet)
-        Me.pgHistory.Controls.Add(Me.Label2)
+        Me.pgHistory.Controls.Add(Me.lblTotalBoardFeet)
         Me.pgHistory.Location = New System.Drawing.Point(4, 22)
         Me.pgHistory.Name = "pgHistory"
         Me.pgHistory.Size = New System.Drawing.Size(512, 326)
@@ -304,14 +304,14 @@ Partial Class frmMain
         Me.txtTotalBoardFeet.TabIndex = 1
         Me.txtTotalBoardFeet.Text = "txtTotalBoardFeet"
         '
-        'Label2
+        'lblTotalBoardFeet
         '
-        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(368, 24)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(128, 16)
-        Me.Label2.TabIndex = 0
-        Me.Label2.Text = "Total Board Feet"
+        Me.lblTotalBoardFeet.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTotalBoardFeet.Location = New System.Drawing.Point(368, 24)
+        Me.lblTotalBoardFeet.Name = "lblTotalBoardFeet"
+        Me.lblTotalBoardFeet.Size = New System.Drawing.Size(128, 16)
+        Me.lblTotalBoardFeet.TabIndex = 0
+        Me.lblTotalBoardFeet.Text = "Total Board Feet"
         '
         'pgEULA
         '
@@ -373,7 +373,7 @@ Partial Class frmMain
         Me.pgLicense.Controls.Add(Me.txtLicenseKey)
         Me.pgLicense.Controls.Add(Me.txtLocalInformation)
         Me.pgLicense.Controls.Add(Me.txtInstalledOn)
-        Me.pgLicense.Controls.Add(Me.Label1)
+        Me.pgLicense.Controls.Add(Me.lblLicenseKey)
         Me.pgLicense.Controls.Add(Me.lblLicenseInformation)
         Me.pgLicense.Controls.Add(Me.lblLocalInformation)
         Me.pgLicense.Controls.Add(Me.lblInstalledOn)
@@ -428,14 +428,14 @@ Partial Class frmMain
         Me.txtInstalledOn.TabIndex = 12
         Me.txtInstalledOn.Text = "txtInstalledOn"
         '
-        'Label1
+        'lblLicenseKey
         '
-        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(56, 256)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(104, 16)
-        Me.Label1.TabIndex = 11
-        Me.Label1.Text = "License Key"
+        Me.lblLicenseKey.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblLicenseKey.Location = New System.Drawing.Point(56, 256)
+        Me.lblLicenseKey.Name = "lblLicenseKey"
+        Me.lblLicenseKey.Size = New System.Drawing.Size(104, 16)
+        Me.lblLicenseKey.TabIndex = 11
+        Me.lblLicenseKey.Text = "License Key"
         '
         'lblLicenseInformation
         '
