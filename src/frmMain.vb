@@ -367,44 +367,44 @@ L0:
 
 100:  On Error GoTo L0
 
-      Dim dVol As Decimal, dTemp As Decimal, iDBH As Integer, lHeight As Long
+      Dim dLogs As Decimal, dBoardFeet As Decimal, iDBH As Integer, lHeight As Long
 
       ' On any error the message box is shown and 0 is returned.
       StandingTreeCalc = 0
 
 110:  lHeight = CLng(txtHeight.Text)
       ' Height is counted in 16-foot logs. 32 feet gives 2.
-      dVol = lHeight / 16
+      dLogs = lHeight / 16
       iDBH = CInt(txtDBH.Text)
 
 200:  Select Case cmbCalculationType.SelectedIndex
 
           Case 1 ' INTERNATIONAL 1/4 INCH RULE
 
-210:          dTemp = (1.52968 * (dVol ^ 2)) + (9.58615 * dVol) - 13.35212 + _
-                      ((1.7962 - (0.27465 * (dVol ^ 2)) - (2.59995 * dVol)) * iDBH) + _
-                      ((0.04482 - (0.00961 * (dVol ^ 2)) + (0.45997 * dVol)) * iDBH ^ 2)
+210:          dBoardFeet = (1.52968 * (dLogs ^ 2)) + (9.58615 * dLogs) - 13.35212 + _
+                           ((1.7962 - (0.27465 * (dLogs ^ 2)) - (2.59995 * dLogs)) * iDBH) + _
+                           ((0.04482 - (0.00961 * (dLogs ^ 2)) + (0.45997 * dLogs)) * iDBH ^ 2)
 
           Case 2 ' SCRIBNER DECIMAL C RULE
 
-220:          dTemp = (17.53508 * dVol) - (0.59242 * (dVol ^ 2)) - 22.50365 + _
-                      ((3.02988 - (0.02302 * (dVol ^ 2)) - (4.34381 * dVol)) * iDBH) + _
-                      ((0.51593 * dVol) - (0.02035 * (dVol ^ 2)) - 0.01969) * iDBH ^ 2
+220:          dBoardFeet = (17.53508 * dLogs) - (0.59242 * (dLogs ^ 2)) - 22.50365 + _
+                           ((3.02988 - (0.02302 * (dLogs ^ 2)) - (4.34381 * dLogs)) * iDBH) + _
+                           ((0.51593 * dLogs) - (0.02035 * (dLogs ^ 2)) - 0.01969) * iDBH ^ 2
 
 
           Case Else ' DOYLE
 
-230:          dTemp = (0.55743 * (dVol ^ 2)) + (41.51275 * dVol) - 29.37337 + _
-                      ((2.78043 - (0.04516 * (dVol ^ 2)) - (8.77272 * dVol)) * iDBH) + _
-                      ((0.04177 - (0.01578 * (dVol ^ 2)) + (0.59042 * dVol)) * iDBH ^ 2)
+230:          dBoardFeet = (0.55743 * (dLogs ^ 2)) + (41.51275 * dLogs) - 29.37337 + _
+                           ((2.78043 - (0.04516 * (dLogs ^ 2)) - (8.77272 * dLogs)) * iDBH) + _
+                           ((0.04177 - (0.01578 * (dLogs ^ 2)) + (0.59042 * dLogs)) * iDBH ^ 2)
 
       End Select
 
-240:  dTemp = Math.Round(dTemp, 2)
+240:  dBoardFeet = Math.Round(dBoardFeet, 2)
 
-300:  If dTemp < 0 Then dTemp = 0
+300:  If dBoardFeet < 0 Then dBoardFeet = 0
 
-900:  StandingTreeCalc = dTemp
+900:  StandingTreeCalc = dBoardFeet
 
 999:  Exit Function
 
@@ -416,12 +416,11 @@ L0:
 
 100:  On Error GoTo L0
 
-      Dim dVol As Decimal, dTemp As Decimal, iDBH As Integer, lHeight As Long
+      Dim dBoardFeet As Decimal, iDBH As Integer, lHeight As Long
 
       LogCalc = 0
 
 110:  lHeight = CLng(txtHeight.Text)
-      dVol = lHeight / 16
       iDBH = CInt(txtDBH.Text)
 
 200:  Select Case cmbCalculationType.SelectedIndex
@@ -429,25 +428,25 @@ L0:
           Case 1 ' INTERNATIONAL 1/4 INCH RULE
 
 
-210:          dTemp = ((0.04976191 * lHeight * (iDBH ^ 2)) + (0.006220239 * (lHeight ^ 2) * iDBH) - (0.1854762 * lHeight * iDBH) + (0.000259176 * (lHeight ^ 3)) - (0.01159226 * (lHeight ^ 2)) + (0.04222222 * lHeight))
+210:          dBoardFeet = ((0.04976191 * lHeight * (iDBH ^ 2)) + (0.006220239 * (lHeight ^ 2) * iDBH) - (0.1854762 * lHeight * iDBH) + (0.000259176 * (lHeight ^ 3)) - (0.01159226 * (lHeight ^ 2)) + (0.04222222 * lHeight))
 
 
           Case 2 ' SCRIBNER DECIMAL C RULE
 
-220:          dTemp = ((0.79 * (iDBH ^ 2)) - (2 * (iDBH)) - 4) * lHeight / 16
+220:          dBoardFeet = ((0.79 * (iDBH ^ 2)) - (2 * (iDBH)) - 4) * lHeight / 16
 
 
           Case Else ' DOYLE
 
-230:          dTemp = ((iDBH - 4) ^ 2) * (lHeight / 16)
+230:          dBoardFeet = ((iDBH - 4) ^ 2) * (lHeight / 16)
 
       End Select
 
-240:  dTemp = Math.Round(dTemp, 2)
+240:  dBoardFeet = Math.Round(dBoardFeet, 2)
 
-300:  If dTemp < 0 Then dTemp = 0
+300:  If dBoardFeet < 0 Then dBoardFeet = 0
 
-900:  LogCalc = dTemp
+900:  LogCalc = dBoardFeet
 
 999:  Exit Function
 L0:
