@@ -581,7 +581,7 @@ L0:
 
 100:  On Error GoTo L0
 
-      Dim lBoardFeet As Double = 0
+      Dim dTotalBoardFeet As Double = 0
 
 110:  lstHistory.Items.Clear()
       txtTotalBoardFeet.Text = ""
@@ -609,7 +609,7 @@ L0:
 
                     If IsNumeric(sBoardFeet) Then
 
-                        lBoardFeet += CDbl(sBoardFeet)
+                        dTotalBoardFeet += CDbl(sBoardFeet)
 
                     End If
 
@@ -621,7 +621,7 @@ L0:
 
 250:  frHistory.Close()
 
-300:  txtTotalBoardFeet.Text = Str(lBoardFeet)
+300:  txtTotalBoardFeet.Text = Str(dTotalBoardFeet)
 
 999:  Return
 
@@ -646,13 +646,13 @@ L0:
           ' The prompt is placed at the form's top-left corner.
           Dim iParentLeft As Integer = Form.ActiveForm.Left, iParentTop As Integer = Form.ActiveForm.Top
 
-210:      Dim sTemp As String, sDescription As String = InputBox("Please enter the description of the tree/log?", "Caculator", "", iParentLeft, iParentTop)
+210:      Dim sEntry As String, sDescription As String = InputBox("Please enter the description of the tree/log?", "Caculator", "", iParentLeft, iParentTop)
 
           ' A cancelled prompt returns an empty string, so the entry is still saved with an empty
           ' description.
           sDescription = Trim(sDescription)
 
-300:      sTemp = sDescription & vbTab & txtDBH.Text & vbTab & txtHeight.Text & vbTab & txtVolume.Text
+300:      sEntry = sDescription & vbTab & txtDBH.Text & vbTab & txtHeight.Text & vbTab & txtVolume.Text
 
 400:      Dim fwHistory As IO.TextWriter
 
@@ -666,7 +666,7 @@ L0:
 
           End If
 
-410:      fwHistory.WriteLine(sTemp)
+410:      fwHistory.WriteLine(sEntry)
 
 420:      fwHistory.Close()
 
@@ -794,17 +794,17 @@ L0:
 
 100:  On Error GoTo L0
 
-110:  Dim i As Integer, sTemp As String = ""
+110:  Dim i As Integer, sClipboard As String = ""
 
 200:  For i = 0 To lstHistory.Items.Count - 1
 
           ' Each entry goes on its own CRLF line, so the tab-separated fields paste as columns. An
           ' empty list copies an empty string.
-          sTemp = sTemp & lstHistory.Items(i) & vbCrLf
+          sClipboard = sClipboard & lstHistory.Items(i) & vbCrLf
 
       Next
 
-210:  Clipboard.SetDataObject(sTemp)
+210:  Clipboard.SetDataObject(sClipboard)
 
 999:  Return
 
