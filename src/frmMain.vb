@@ -688,15 +688,9 @@ L0:
 
 110:  Dim fwSettings As IO.TextWriter = IO.File.CreateText(sFileSettings)
 
-200:  Dim iStanding As Integer, iCalculation As Integer
+210:  fwSettings.WriteLine(cmbCalculationType.SelectedIndex)
 
-210:  iCalculation = cmbCalculationType.SelectedIndex
-
-      fwSettings.WriteLine(iCalculation)
-
-      iStanding = cmbStandingTree.SelectedIndex
-
-      fwSettings.WriteLine(iStanding)
+      fwSettings.WriteLine(cmbStandingTree.SelectedIndex)
 
 220:  fwSettings.Close()
 
